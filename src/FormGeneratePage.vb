@@ -1,0 +1,5 @@
+''' <summary>
+''' Shown while the Colour step builds its preview.
+''' </summary>
+Public Class FormGeneratePage
+End Class
