@@ -177,6 +177,7 @@ Public Class UCCreatePage
         cboLanguage.Items.Add(New LangItem(Me, "French"))
         cboLanguage.Items.Add(New LangItem(Me, "German"))
         cboLanguage.Items.Add(New LangItem(Me, "Spanish"))
+        cboLanguage.Items.Add(New LangItem(Me, "Vietnamese"))
         ' The stored library name is cut at its first dot to compare with library base names, so
         ' "style.lml" becomes "style".
         m_kernel.GetApplicationData("LMLFilename", m_fromlib)
