@@ -48,7 +48,7 @@ Public Class Wizard
     End Sub
 
     Public Function ProjectFile(ByVal name As String) As String
-        Return Kernel.ScnPath + name.Replace("\"c, Path.DirectorySeparatorChar)
+        Return Kernel.ScnPath + name
     End Function
 
     ''' <summary>
@@ -69,6 +69,15 @@ Public Class Wizard
                 Next
             End Sub
         t.Start()
+    End Sub
+
+    Public Shared Function Texts(ByVal lv As ListView) As String()
+        Return lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+    End Function
+
+    ''' <summary>Raises a control's event as the control itself does, through its On... method.</summary>
+    Public Shared Sub Raise(ByVal ctrl As Control, ByVal method As String, ByVal e As EventArgs)
+        ctrl.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(ctrl, {e})
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
