@@ -9,6 +9,8 @@ Module Program
         Dim form As New Form With {.Text = "Create a page", .Width = 900, .Height = 700}
         Dim wizard As New RalreRel.UCCreatePage With {.Dock = DockStyle.Fill}
         form.Controls.Add(wizard)
+        ' The wizard steps through its tabs from the start, so its window must exist by then.
+        form.Show()
         wizard.Init(kernel)
         If args.Length > 1 AndAlso args(1) = "page" Then
             wizard.SetForNewPage()
