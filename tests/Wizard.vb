@@ -2,8 +2,8 @@
 
 ''' <summary>
 ''' The host's part, as the example does it: a shown form holding the wizard with the stand-in
-''' kernel on a fresh project folder. Library files and folders written beside the test
-''' executable through AddLib are removed again on Dispose.
+''' kernel on a fresh project folder. Files written beside the test executable through AddLib
+''' and AddFile are deleted again on Dispose.
 ''' </summary>
 Public Class Wizard
     Implements IDisposable
