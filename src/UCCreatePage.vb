@@ -1232,7 +1232,7 @@ Public Class UCCreatePage
         ' The palette control is bound to the preview kernel, so colour edits act on the preview
         ' page.
         UcPalette1.Init(m_kernelPreview)
-        f.Hide()
+        f.Close()
         Me.Cursor = Cursors.Default
     End Sub
     Private Sub DestroyPreview()
@@ -1482,6 +1482,7 @@ Public Class UCCreatePage
             Dim solidBrushSelect As New SolidBrush(colorSelect)
 
             grPrec.FillRectangle(solidBrushSelect, e.Bounds)
+            solidBrushSelect.Dispose()
         Else
             br = SystemBrushes.WindowText
         End If
