@@ -17,6 +17,18 @@ Public Class InitTests
     End Sub
 
     <Fact>
+    Public Sub Init_SelectsVietnameseWhenTheLocalizedLabelSaysSo()
+        Using w = New Wizard()
+            w.UC.LabelIndexLangage.Text = "Vietnamese"
+            Dim box = Wizard.Answer("OK")
+            w.Init()
+            box.Stop()
+            Assert.Equal(5, w.UC.cboLanguage.SelectedIndex)
+            Assert.Equal(".html", w.UC.cboExtention.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Init_WithoutLibFolder_ShowsTheErrorAndHidesTheWizard()
         Directory.Move(Wizard.AppPath + "Lib", Wizard.AppPath + "Lib.off")
         Try

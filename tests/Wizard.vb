@@ -53,9 +53,9 @@ Public Class Wizard
 
     ''' <summary>
     ''' Answers the next modal box the wizard opens: action gets the box, and the button whose text
-    ''' contains button is clicked.
+    ''' contains button is clicked. Stopping the returned timer cancels the answer.
     ''' </summary>
-    Public Shared Sub Answer(ByVal button As String, Optional ByVal action As Action(Of Form) = Nothing)
+    Public Shared Function Answer(ByVal button As String, Optional ByVal action As Action(Of Form) = Nothing) As Timer
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick,
             Sub()
@@ -69,7 +69,8 @@ Public Class Wizard
                 Next
             End Sub
         t.Start()
-    End Sub
+        Return t
+    End Function
 
     Public Shared Function Texts(ByVal lv As ListView) As String()
         Return lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
