@@ -1466,14 +1466,14 @@ Public Class UCCreatePage
     Private Sub ListViewDraw_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawListViewItemEventArgs) Handles ListViewThemeAbstract.DrawItem, ListViewThemeColorFix.DrawItem, ListViewThemeEmpty.DrawItem, ListViewStyleV5.DrawItem, ListViewStyleVx.DrawItem, ListViewStyleV6.DrawItem, ListViewPage.DrawItem
         If m_DontDrawListView Then Exit Sub
         Dim br As Brush
-        Dim grPrec As Graphics = e.Graphics
-        Dim liPrec As ListViewItem = e.Item
-        Dim im As Image = liPrec.ImageList.Images.Item(liPrec.ImageIndex)
+        Dim gr As Graphics = e.Graphics
+        Dim lvi As ListViewItem = e.Item
+        Dim im As Image = lvi.ImageList.Images.Item(lvi.ImageIndex)
 
 
-        grPrec.DrawImage(im, e.Bounds.X + CInt((e.Bounds.Width - im.Width) / 2), e.Bounds.Y + 2, im.Width, im.Width)
+        gr.DrawImage(im, e.Bounds.X + CInt((e.Bounds.Width - im.Width) / 2), e.Bounds.Y + 2, im.Width, im.Width)
 
-        If liPrec.Selected Then
+        If lvi.Selected Then
             br = SystemBrushes.HighlightText
             Dim colorSelect As Color
             ' Alpha 150 of 255 tints a selected item with the highlight colour while the thumbnail
@@ -1481,39 +1481,39 @@ Public Class UCCreatePage
             colorSelect = Color.FromArgb(150, SystemColors.Highlight.R, SystemColors.Highlight.G, SystemColors.Highlight.B)
             Dim solidBrushSelect As New SolidBrush(colorSelect)
 
-            grPrec.FillRectangle(solidBrushSelect, e.Bounds)
+            gr.FillRectangle(solidBrushSelect, e.Bounds)
             solidBrushSelect.Dispose()
         Else
             br = SystemBrushes.WindowText
         End If
 
 
-        Dim FReri As SizeF
-        FReri = grPrec.MeasureString(liPrec.Text, liPrec.Font)
+        Dim textSize As SizeF
+        textSize = gr.MeasureString(lvi.Text, lvi.Font)
         ' Captions wider than 96 pixels are split at " - " or " – " into two centred lines. The
         ' second line is cut with "..." to fit the item width less 10 pixels.
-        If FReri.Width <= 96 Then
+        If textSize.Width <= 96 Then
             Dim r As Integer
             r = im.Height + 3
-            grPrec.DrawString(liPrec.Text, liPrec.Font, br, e.Bounds.X + CInt((e.Bounds.Width - FReri.Width) / 2) + 3, e.Bounds.Y + r)
+            gr.DrawString(lvi.Text, lvi.Font, br, e.Bounds.X + CInt((e.Bounds.Width - textSize.Width) / 2) + 3, e.Bounds.Y + r)
         Else
             Dim pos As Integer
             Dim text1, text2, newtext As String
 
-            pos = InStr(liPrec.Text, " - ")
+            pos = InStr(lvi.Text, " - ")
             If pos = 0 Then
-                pos = InStr(liPrec.Text, " – ")
+                pos = InStr(lvi.Text, " – ")
             End If
             If pos > 0 Then
-                text1 = Mid(liPrec.Text, 1, pos - 1)
+                text1 = Mid(lvi.Text, 1, pos - 1)
                 ' pos + 3 skips the three-character separator.
-                text2 = Mid(liPrec.Text, pos + 3)
-                FReri = grPrec.MeasureString(text2, liPrec.Font)
-                If FReri.Width > e.Bounds.Width - 10 Then
+                text2 = Mid(lvi.Text, pos + 3)
+                textSize = gr.MeasureString(text2, lvi.Font)
+                If textSize.Width > e.Bounds.Width - 10 Then
                     newtext = Mid(text2, 1, text2.Length - 1)
                     While True
-                        FReri = grPrec.MeasureString(newtext & "...", liPrec.Font)
-                        If FReri.Width <= e.Bounds.Width - 10 Then
+                        textSize = gr.MeasureString(newtext & "...", lvi.Font)
+                        If textSize.Width <= e.Bounds.Width - 10 Then
                             Exit While
                         End If
                         newtext = Mid(newtext, 1, newtext.Length - 1)
@@ -1521,7 +1521,7 @@ Public Class UCCreatePage
                     text2 = newtext & "..."
                 End If
             Else
-                text1 = liPrec.Text
+                text1 = lvi.Text
                 text2 = ""
             End If
             If text1 <> "" And text2 <> "" Then
@@ -1529,16 +1529,16 @@ Public Class UCCreatePage
                 ' Two-line captions start 15 pixels above the image bottom. With a 100-pixel image
                 ' the first line is drawn 85 pixels below the item top.
                 r = im.Height - 15
-                FReri = grPrec.MeasureString(text1, liPrec.Font)
-                grPrec.DrawString(text1, liPrec.Font, br, e.Bounds.X + CInt((e.Bounds.Width - FReri.Width) / 2) + 3, e.Bounds.Y + r)
-                r = r + (FReri.Height + 3)
-                FReri = grPrec.MeasureString(text2, liPrec.Font)
-                grPrec.DrawString(text2, liPrec.Font, br, e.Bounds.X + CInt((e.Bounds.Width - FReri.Width) / 2) + 3, e.Bounds.Y + r)
+                textSize = gr.MeasureString(text1, lvi.Font)
+                gr.DrawString(text1, lvi.Font, br, e.Bounds.X + CInt((e.Bounds.Width - textSize.Width) / 2) + 3, e.Bounds.Y + r)
+                r = r + (textSize.Height + 3)
+                textSize = gr.MeasureString(text2, lvi.Font)
+                gr.DrawString(text2, lvi.Font, br, e.Bounds.X + CInt((e.Bounds.Width - textSize.Width) / 2) + 3, e.Bounds.Y + r)
             Else
                 Dim r As Integer
                 r = im.Height + 3
-                FReri = grPrec.MeasureString(text1, liPrec.Font)
-                grPrec.DrawString(text1, liPrec.Font, br, e.Bounds.X + CInt((e.Bounds.Width - FReri.Width) / 2) + 3, e.Bounds.Y + r)
+                textSize = gr.MeasureString(text1, lvi.Font)
+                gr.DrawString(text1, lvi.Font, br, e.Bounds.X + CInt((e.Bounds.Width - textSize.Width) / 2) + 3, e.Bounds.Y + r)
             End If
         End If
 
