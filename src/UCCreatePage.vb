@@ -402,8 +402,8 @@ Public Class UCCreatePage
                 Exit Sub
             End If
             Dim ld As LibStyle
-            Dim read_only As Object = True
-            Dim removable As Object = False
+            Dim read_only As Boolean = True
+            Dim removable As Boolean = False
             Dim Filename As String
             line = sr.ReadLine().Trim
             If InStr(line, "Read_Write") Then
@@ -551,10 +551,10 @@ Public Class UCCreatePage
                 Exit Sub
             End If
             Dim lt As LibTheme
-            Dim read_write As Object = True
+            Dim read_only As Boolean = True
             line = sr.ReadLine().Trim
             If InStr(line, "Read_Write") Then
-                read_write = False
+                read_only = False
             End If
             While Not sr.EndOfStream
                 line = sr.ReadLine().Trim
@@ -639,10 +639,10 @@ Public Class UCCreatePage
                 Exit Sub
             End If
             Dim lt As LibTheme
-            Dim read_write As Object = True
+            Dim read_only As Boolean = True
             line = sr.ReadLine().Trim
             If InStr(line, "Read_Write") Then
-                read_write = False
+                read_only = False
             End If
             While Not sr.EndOfStream
                 line = sr.ReadLine().Trim
@@ -1335,7 +1335,7 @@ Public Class UCCreatePage
                 ' straight away.
                 If File.Exists(filename) And File.Exists(ffilename) Then
                     Dim sr1 As StreamReader, sr2 As StreamReader
-                    Dim line1, line2 As Object
+                    Dim line1, line2 As String
                     sr1 = New StreamReader(filename, System.Text.Encoding.Default)
                     sr2 = New StreamReader(ffilename, System.Text.Encoding.Default)
                     Do
@@ -1671,7 +1671,7 @@ Public Class UCCreatePage
         ' ListPages is a 1-based Collection, so the 0-based page index is shifted by one.
         Dim lp As LibPage = lpg(GetCurrentPageIndex() + 1)
         Dim username2 As String
-        Dim pos
+        Dim pos As Integer
         username2 = username
         ' Everything from the first dot on is dropped: "about.html" becomes "about", and "a.b.c"
         ' becomes "a".
@@ -1784,7 +1784,7 @@ Public Class UCCreatePage
         ' before the writer reopens the same path.
         Dim sr As New StreamReader(pagefilenamereal, System.Text.Encoding.UTF8)
         Dim newcontent As String = ""
-        Dim mydoss As Object = ""
+        Dim mydoss As String = ""
         ' A page in a subfolder sits one level below ScnPath, so the extra "." turns ".\Images"
         ' into "..\Images". SetForNewPage lists only direct subfolders of ScnPath.
         If dossier <> "" Then
