@@ -48,7 +48,7 @@ Public Class UCCreatePage
             Select Case m.Msg
                 ' Returning 0 reports no UI state flags set, so focus cues are not hidden.
                 Case WM_QUERYUISTATE
-                    m.Result = New System.IntPtr(0)
+                    m.Result = IntPtr.Zero
                 ' A click into the preview first focuses the panel's grandparent, the Colour tab
                 ' page, and is then handled normally.
                 Case WM_MOUSEACTIVATE
@@ -272,14 +272,14 @@ Public Class UCCreatePage
             If str <> "" Then
                 If InStr(str, "Abstract") > 0 Then
                     indexthemeAbstract = GetThemeAbstractIndex(str)
-                    If (indexthemeAbstract) < 0 Then
+                    If indexthemeAbstract < 0 Then
                         indexthemeAbstract = 0
                     End If
                     indextheme = 0
                     RadioThemeAbstract.Checked = True
                 Else
                     indextheme = GetThemeColorFixIndex(str)
-                    If (indextheme) < 0 Then
+                    If indextheme < 0 Then
                         indextheme = 0
                     End If
                     indexthemeAbstract = 0
@@ -1047,7 +1047,7 @@ Public Class UCCreatePage
     ''' &lt;name&gt;.pag already exists in the chosen folder, a counter from 2 is appended. With
     ''' page.pag and page2.pag present the result is "page3".
     ''' </summary>
-    Private Function GetGenaratedPageName() As String
+    Private Function GetGeneratedPageName() As String
         Dim pagename = "page"
 
         If ListViewPage.SelectedItems.Count = 1 Then
@@ -1090,7 +1090,7 @@ Public Class UCCreatePage
             Exit Sub
         End If
 
-        Dim pagename = GetGenaratedPageName()
+        Dim pagename = GetGeneratedPageName()
         TextPageName.Text = lmutil.ValidateNameForFTP("", pagename)
         TextTitle.Text = pagename
     End Sub
