@@ -718,8 +718,6 @@ Public Class UCCreatePage
         Dim il As ImageList
         Dim lvi As ListViewItem
 
-        mx = 255
-        my = 255
         mx = 250
         my = 250
 
@@ -914,7 +912,7 @@ Public Class UCCreatePage
     ''' otherwise. ImageIndex i relies on images being added in page order.
     ''' </summary>
     Public Sub FillListViewPage()
-        Dim i, mx, my As Integer
+        Dim i As Integer
         Dim ld As LibPage
         Dim il As ImageList
         Dim lvi As ListViewItem
@@ -1649,9 +1647,8 @@ Public Class UCCreatePage
     ''' </summary>
     Public Function CreatePage() As String
         Dim username As String
-        Dim bgcolor As String
         Dim extension As String = cboExtention.Text
-        Dim thumb, thumbname As String
+        Dim thumb As String
 
         ' For an existing project an empty name is regenerated until one is found. A new project
         ' may leave it empty and falls back to "index".
