@@ -1,7 +1,4 @@
 Imports System.IO
-Imports System.Text
-Imports System.Runtime.InteropServices
-Imports MWKernel = LMHypKernelWrp9.CLMKernel
 Imports LMHypKernelWrp9
 Imports LMUtilCom9
 Imports System.Resources
